@@ -17,6 +17,7 @@ Public Class FindDir
     Private Sub LoadTreeView()        ' Load tvw.
 
         tvwRoot.Nodes.Clear()        ' Erase tvw. 
+        tvwRoot.PathSeparator = Path.DirectorySeparatorChar        ' FullPath joins as the disk does.
 
         Dim strRoot As String        ' Create string for root node.
 
@@ -37,7 +38,7 @@ Public Class FindDir
 
     Private Sub AddFolders(ByVal nod As System.Windows.Forms.TreeNode)
 
-        Dim strPath As String = nod.FullPath        ' Get full path.
+        Dim strPath As String = NodePath(nod)        ' Get full path.
 
         Dim strDir As String        ' Create string for directory.
 
@@ -56,6 +57,14 @@ Public Class FindDir
 
         End With
     End Sub
+
+
+    ' A root node's text, a drive such as "C:\" or "/", already ends in the separator that FullPath
+    ' adds after it.
+    Private Function NodePath(ByVal nod As System.Windows.Forms.TreeNode) As String
+        Dim strSep As String = Path.DirectorySeparatorChar
+        Return nod.FullPath.Replace(strSep & strSep, strSep)
+    End Function
 
 
     Private Sub tvwRoot_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles tvwRoot.BeforeExpand
@@ -78,14 +87,14 @@ Public Class FindDir
 
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If tvwRoot.SelectedNode Is Nothing Then Exit Sub
         ' This changes the process-wide working directory, so relative paths used afterwards
         ' resolve against the chosen folder.
-        Directory.SetCurrentDirectory(tvwRoot.SelectedNode.FullPath.ToString())
-        Me.Dispose()
+        Directory.SetCurrentDirectory(NodePath(tvwRoot.SelectedNode))
+        Me.Close()
     End Sub
 End Class

@@ -36,17 +36,18 @@ Public Class Main
 
         Dim CurDir As System.IO.DirectoryInfo
         CurDir = New System.IO.DirectoryInfo(DirectoryPath.Text.ToString)
-        ' Repainting is held until EndUpdate while the list is rebuilt.
-        FileList.BeginUpdate()
-        FileList.Items.Clear()
         If CurDir.Exists = False Then
             MsgBox("此文件夹不存在！", MsgBoxStyle.OkOnly, "警告：")
             DirectoryPath.Text = System.IO.Directory.GetCurrentDirectory.ToString
         End If
 
         ' Re-reads the path, since it may have been reset above. Setting DirectoryPath.Text there
-        ' raises this handler again before the rest of this call runs.
+        ' raises this handler again before the rest of this call runs, so the list is cleared only
+        ' here, after it.
         CurDir = New System.IO.DirectoryInfo(DirectoryPath.Text.ToString)
+        ' Repainting is held until EndUpdate while the list is rebuilt.
+        FileList.BeginUpdate()
+        FileList.Items.Clear()
         If IncludeSubDir.Checked And CurDir.GetDirectories.Length >= 0 Then
             DirListViewShow()
         End If
@@ -211,9 +212,9 @@ Public Class Main
         Dim I As Integer
         Dim CurDir As String = DirectoryPath.Text.ToString
 
-        ' Drops a trailing backslash so names join with one separator, e.g. "C:\" and "a.txt" give
+        ' Drops a trailing separator so names join with one separator, e.g. "C:\" and "a.txt" give
         ' "C:\a.txt".
-        If Strings.Right(CurDir, 1) = "\" Then CurDir = Strings.Left(CurDir, CurDir.Length - 1)
+        If Strings.Right(CurDir, 1) = IO.Path.DirectorySeparatorChar Then CurDir = Strings.Left(CurDir, CurDir.Length - 1)
         With FileList
             For I = 0 To .SelectedItems.Count - 1
                 If .SelectedItems(I).ImageIndex = 0 Then
@@ -234,8 +235,8 @@ Public Class Main
     End Sub
 
     ''' <summary>
-    ''' Deletes all files in path by wildcard, then recurses into subfolders. A folder is removed
-    ''' only when it had no subfolders at the time of the check.
+    ''' Deletes all files in path by wildcard, then recurses into subfolders, then removes the
+    ''' folder itself.
     ''' </summary>
     Private Function KillDir(ByVal path As String) As String
         Dim ds As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(path)
@@ -246,9 +247,8 @@ Public Class Main
             For Each subdir As System.IO.DirectoryInfo In ds.GetDirectories
                 KillDir(subdir.FullName.ToString)
             Next
-        Else
-            RmDir(ds.FullName.ToString)
         End If
+        RmDir(ds.FullName.ToString)
     End Function
 
     Private Sub FileListViewMenuAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileListViewMenuAll.Click
@@ -361,10 +361,10 @@ Public Class Main
         ' Folder items have image index 0. Changing DirectoryPath reloads the list through its
         ' TextChanged handler.
         If FileList.FocusedItem.ImageIndex = 0 Then
-            If Strings.Right(DirectoryPath.Text.ToString, 1) = "\" Then
+            If Strings.Right(DirectoryPath.Text.ToString, 1) = IO.Path.DirectorySeparatorChar Then
                 DirectoryPath.Text += FileList.FocusedItem.Text.ToString
             Else
-                DirectoryPath.Text += "\" & FileList.FocusedItem.Text.ToString
+                DirectoryPath.Text += IO.Path.DirectorySeparatorChar & FileList.FocusedItem.Text.ToString
             End If
         End If
         FileList.Refresh()
@@ -409,8 +409,6 @@ Public Class Main
                 Dim C As ExcelWorkbook, SH As ExcelWorksheet, I As Integer
                 A = New System.IO.FileInfo(TB_FileRenameLoad.Text.ToString)
                 If A.Exists Then
-                    ' EPPlus needs the license context set before a package is created.
-                    ExcelPackage.LicenseContext = OfficeOpenXml.LicenseContext.Commercial
                     B = New OfficeOpenXml.ExcelPackage(A)
                     C = B.Workbook
                     ' The sheet name must match the one written by Bt_FileRenameDownload_Click.
@@ -473,7 +471,6 @@ Public Class Main
                 Dim C As ExcelWorkbook, SH As ExcelWorksheet, I As Integer
                 A = New System.IO.FileInfo(TB_FileRenameLoad.Text.ToString)
                 If A.Exists Then
-                    ExcelPackage.LicenseContext = OfficeOpenXml.LicenseContext.Commercial
                     B = New OfficeOpenXml.ExcelPackage(A)
                     C = B.Workbook
                     SH = C.Worksheets("文件更名模板")
@@ -532,9 +529,9 @@ Public Class Main
                 If Me.FileList.SelectedItems(I).ImageIndex = 0 Then
 
                     ' A folder whose list starts with the "Nothing" sentinel adds no files.
-                    If ListAllFiles(DirectoryPath.Text.ToString & "\" & Me.FileList.SelectedItems(I).Text.ToString)(0) = "Nothing" Then
+                    If ListAllFiles(DirectoryPath.Text.ToString & IO.Path.DirectorySeparatorChar & Me.FileList.SelectedItems(I).Text.ToString)(0) = "Nothing" Then
                     Else
-                        For Each K In ListAllFiles(DirectoryPath.Text.ToString & "\" & Me.FileList.SelectedItems(I).Text.ToString)
+                        For Each K In ListAllFiles(DirectoryPath.Text.ToString & IO.Path.DirectorySeparatorChar & Me.FileList.SelectedItems(I).Text.ToString)
                             ReDim Preserve TempFStruct(J)
                             TempFStruct(J) = K
                             J = J + 1
@@ -542,7 +539,7 @@ Public Class Main
                     End If
                 Else
                     ReDim Preserve TempFStruct(J)
-                    TempFStruct(J) = DirectoryPath.Text.ToString & "\" & Me.FileList.SelectedItems(I).Text.ToString
+                    TempFStruct(J) = DirectoryPath.Text.ToString & IO.Path.DirectorySeparatorChar & Me.FileList.SelectedItems(I).Text.ToString
                     J = J + 1
                 End If
             Next
@@ -566,9 +563,9 @@ Public Class Main
         Dim OutPutStruct(SFiles.Length - 1) As String
         Dim CurDir As String = DirectoryPath.Text.ToString
         Dim EachFile As System.IO.FileInfo
-        ' The trailing backslash is removed so the relative part after CurDir and its separator is
+        ' The trailing separator is removed so the relative part after CurDir and its separator is
         ' measured correctly; "C:\" becomes "C:".
-        If Strings.Right(CurDir, 1) = "\" Then CurDir = Strings.Left(CurDir, CurDir.Length - 1)
+        If Strings.Right(CurDir, 1) = IO.Path.DirectorySeparatorChar Then CurDir = Strings.Left(CurDir, CurDir.Length - 1)
         For I = 0 To SFiles.Length - 1
             EachFile = New System.IO.FileInfo(SFiles(I).ToString)
             If StrComp(EachFile.DirectoryName.ToString, CurDir, CompareMethod.Text) = 0 Then
@@ -578,8 +575,8 @@ Public Class Main
                 OutPutStruct(I) = Replace(OutPutStringStyle.Text.ToString, "/[Pdir]", "", , , CompareMethod.Text)
             Else
                 ' [Pdir] becomes the path below the current folder, e.g. "img\sub" for
-                ' "D:\web\img\sub".
-                OutPutStruct(I) = Replace(OutPutStringStyle.Text.ToString, "[Pdir]", Strings.Right(EachFile.DirectoryName.ToString, EachFile.DirectoryName.ToString.Length - CurDir.Length - 1), , , CompareMethod.Text)
+                ' "D:\web\img\sub", with "\" between its folders on any system.
+                OutPutStruct(I) = Replace(OutPutStringStyle.Text.ToString, "[Pdir]", Strings.Right(EachFile.DirectoryName.ToString, EachFile.DirectoryName.ToString.Length - CurDir.Length - 1).Replace(IO.Path.DirectorySeparatorChar, "\"c), , , CompareMethod.Text)
             End If
             OutPutStruct(I) = Replace(OutPutStruct(I).ToString, "[FileName]", EachFile.Name.ToString, , , CompareMethod.Text)
             ' Runs last so that backslashes from both [Pdir] and the template are turned into the
@@ -658,7 +655,7 @@ Public Class Main
             Next
         Else
             For FNCount = 0 To Num - 1
-                RNStruct(FNCount) = FullChar(CharStart.SelectedIndex + FNCount + 36, Convert.ToInt32(CharLen.Value))
+                RNStruct(FNCount) = FullChar(CharStart.Items.IndexOf(CharStart.Text) + FNCount, Convert.ToInt32(CharLen.Value))
             Next
         End If
         Return RNStruct
@@ -713,9 +710,9 @@ Public Class Main
     End Function
 
     ''' <summary>
-    ''' Returns the full paths of all files under path, including subfolders. Element 0 holds the
-    ''' sentinel "Nothing" when no path was put there. A full path can never equal that word, so it
-    ''' cannot be confused with a real file.
+    ''' Returns the full paths of all files under path, including subfolders, or the sentinel
+    ''' "Nothing" alone when there is none. A full path can never equal that word, so it cannot be
+    ''' confused with a real file.
     ''' </summary>
     Private Function ListAllFiles(ByVal path As String) As String()
         Dim ds As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(path)
@@ -743,18 +740,18 @@ Public Class Main
                 Next
             Next
         End If
-        ' Compacts the list. Element 0 is copied as it is, and only non-sentinel entries after it
-        ' are kept, so the result always has at least one element.
+        ' Compacts the list. Element 0 is copied as it is and stays only when it is a file; the
+        ' non-sentinel entries after it are kept, so the result always has at least one element.
         ReDim nFList(sdFList.Length - 1)
         nFList(0) = sdFList(0).ToString
-        sdFP_c = 0
+        If nFList(0) = "Nothing" Then sdFP_c = -1 Else sdFP_c = 0
         For I = 1 To sdFList.Length - 1
             If sdFList(I) <> "Nothing" Then
                 sdFP_c += 1
                 nFList(sdFP_c) = sdFList(I).ToString
             End If
         Next
-        ReDim Preserve nFList(sdFP_c)
+        ReDim Preserve nFList(Math.Max(sdFP_c, 0))
         Return nFList
     End Function
 
@@ -795,7 +792,6 @@ Public Class Main
     End Sub
 
     Private Sub Bt_FileRenameDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bt_FileRenameDownload.Click
-        ExcelPackage.LicenseContext = OfficeOpenXml.LicenseContext.Commercial
         Dim OutBook As ExcelPackage = New ExcelPackage
         Dim OutBook_Main As ExcelWorkbook = OutBook.Workbook
         ' Same sheet name that preview and run look up.
@@ -852,7 +848,7 @@ Public Class Main
 
     Private Sub Bt_FileRenameLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bt_FileRenameLoad.Click
         If TB_FileRenameLoad.TextLength > 0 Then
-            Me.OpenFileDialog1.InitialDirectory = TB_FileRenameLoad.Text.Substring(0, TB_FileRenameLoad.Text.ToString.LastIndexOf("\"))
+            Me.OpenFileDialog1.InitialDirectory = TB_FileRenameLoad.Text.Substring(0, TB_FileRenameLoad.Text.ToString.LastIndexOf(IO.Path.DirectorySeparatorChar))
         Else
             Me.OpenFileDialog1.InitialDirectory = System.IO.Directory.GetCurrentDirectory.ToString
         End If
@@ -862,7 +858,7 @@ Public Class Main
         If Not IsNothing(OpenFileDialog1.FileName) Then
             TB_FileRenameLoad.Text = OpenFileDialog1.FileName.ToString
             ' Shows the workbook's folder, which reloads the list.
-            DirectoryPath.Text = TB_FileRenameLoad.Text.Substring(0, TB_FileRenameLoad.Text.ToString.LastIndexOf("\"))
+            DirectoryPath.Text = TB_FileRenameLoad.Text.Substring(0, TB_FileRenameLoad.Text.ToString.LastIndexOf(IO.Path.DirectorySeparatorChar))
             ' Selecting an item enables preview and run and gives Page_Rename_AllFiles a
             ' selection. The workbook sits in that folder, so the list is not empty.
             FileList.Items.Item(0).Selected = True

@@ -3,9 +3,9 @@
 ''' </summary>
 Public Class OutputPreView
     Private Sub Btn_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Close.Click
-        ' Dispose releases the form, so the caller must read PreFileList before this, and the form
-        ' cannot be shown again.
-        Me.Dispose()
+        ' Close ends ShowDialog and the caller disposes the form; a form disposed inside its own
+        ' ShowDialog leaves the main window disabled under Mono.
+        Me.Close()
     End Sub
 
     Private Sub Btn_Run_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Run.Click

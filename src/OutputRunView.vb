@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class OutputRunView
     Private Sub Btn_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Close.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     ''' <summary>

@@ -3,7 +3,7 @@ Imports System.IO
 Public Class RenameRunView
 
     Private Sub Btn_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Close.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     ''' <summary>
@@ -41,6 +41,28 @@ Public Class RenameRunView
                 End If
             End Try
 
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' 撤消: each file that the run renamed (marked √) gets its original path back, and its mark
+    ''' shows √ or × for this rename.
+    ''' </summary>
+    Private Sub Btn_Run_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Run.Click
+        Dim i As Integer
+        Dim FormerName, LateName As String
+        For i = 0 To PreFileList.Items.Count - 1
+            If PreFileList.Items(i).SubItems(3).Text = "√" Then
+                FormerName = PreFileList.Items(i).SubItems(0).Text.ToString
+                LateName = Path.Combine(New FileInfo(FormerName).DirectoryName, PreFileList.Items(i).SubItems(2).Text.ToString)
+                Try
+                    Rename(LateName, FormerName)
+                Catch ex As Exception
+                    PreFileList.Items(i).SubItems(3).Text = "×"
+                    Beep()
+                    MsgBox(ex.Message.ToString, 0, "命名错误")
+                End Try
+            End If
         Next
     End Sub
 End Class

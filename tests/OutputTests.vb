@@ -1,0 +1,78 @@
+Imports System.IO
+Imports System.Linq
+Imports System.Windows.Forms
+Imports Xunit
+
+' 列表格式化输出 (page 2).
+Public Class OutputTests
+    Private ReadOnly lines As String() = {"http://192.168.1.3/img/sub/b.png", "http://192.168.1.3/report.txt"}
+
+    ' The main window on page 2 in a folder web, with img (as a folder) and report.txt selected.
+    Private Shared Function OpenOutputPage() As Main
+        NewFolder("img/sub/b.png", "report.txt")
+        Dim m = OpenMain(subFolders:=True)
+        m.MainControlPages.SelectedIndex = 2
+        SelectOnly(m, "img", "report.txt")
+        Return m
+    End Function
+
+    <Fact>
+    Public Sub PreviewListsTheLinesAndSavesThem()
+        Dim saved = Path.Combine(NewFolder(), "out.txt")
+        Using m = OpenOutputPage()
+            Dim rows As String() = Nothing
+            Dim label As String = Nothing
+            OnNextWindow(Sub(w)
+                             Dim v = DirectCast(w, OutputPreView)
+                             OnNextWindow(Sub(d) ChooseFile(d, saved))
+                             v.Btn_Run.PerformClick()
+                             rows = Ui.Rows(v.PreFileList)
+                             label = v.SaveFileLabel.Text
+                             v.Btn_Close.PerformClick()
+                         End Sub)
+            m.Btn_Preview.PerformClick()
+            Dim web = m.DirectoryPath.Text
+            Assert.Equal({Path.Combine(web, "img", "sub", "b.png") & "|→|" & lines(0) & "|√",
+                          Path.Combine(web, "report.txt") & "|→|" & lines(1) & "|√"}, rows)
+            Assert.Equal(saved & " －保存成功！", label)
+            Assert.Equal(lines, File.ReadAllLines(saved))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RunAppendsTheLinesToTheChosenFile()
+        Dim saved = Path.Combine(NewFolder(), "out.txt")
+        Using m = OpenOutputPage()
+            m.IncludeOutPutFile.Checked = True
+            OnNextWindow(Sub(d) ChooseFile(d, saved))
+            m.Btn_SaveAs.PerformClick()
+            Assert.Equal(saved, m.OutPutFileName.Text)
+            File.WriteAllText(saved, "old" & Environment.NewLine)
+            Dim rows As String() = Nothing
+            OnNextWindow(Sub(w)
+                             rows = Ui.Rows(DirectCast(w, OutputRunView).PreFileList)
+                             DirectCast(w, OutputRunView).Btn_Close.PerformClick()
+                         End Sub)
+            m.Btn_Run.PerformClick()
+            Assert.All(rows, Sub(r) Assert.EndsWith("|√", r))
+            Assert.Equal({"old"}.Concat(lines), File.ReadAllLines(saved))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RunWithoutAFileWarnsAndWritesNothing()
+        Using m = OpenOutputPage()
+            Dim web = m.DirectoryPath.Text
+            Dim before = FilesBelow(web)
+            Dim title As String = Nothing
+            OnNextWindow(Sub(w)
+                             title = w.Text
+                             Press(w, "OK")
+                         End Sub)
+            m.Btn_Run.PerformClick()
+            Assert.Equal("错误提示", title)
+            Assert.Equal(before, FilesBelow(web))
+            Assert.False(m.Btn_SaveAs.Enabled Or m.OutPutFileName.Enabled)
+        End Using
+    End Sub
+End Class
