@@ -268,13 +268,14 @@ Public Class Main
     Private Sub IncludeSubDir_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IncludeSubDir.CheckedChanged
         Dim CurDir As System.IO.DirectoryInfo
         CurDir = New System.IO.DirectoryInfo(DirectoryPath.Text.ToString)
-        FileList.Items.Clear()
         If CurDir.Exists = False Then
             MsgBox("此文件夹不存在！", MsgBoxStyle.OkOnly, "警告：")
             DirectoryPath.Text = System.IO.Directory.GetCurrentDirectory.ToString
         End If
 
+        ' Cleared after the reset above, whose TextChanged has already listed the folder.
         CurDir = New System.IO.DirectoryInfo(DirectoryPath.Text.ToString)
+        FileList.Items.Clear()
         If IncludeSubDir.Checked And CurDir.GetDirectories.Length > 0 Then
             DirListViewShow()
         End If

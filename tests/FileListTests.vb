@@ -121,7 +121,7 @@ Public Class FileListTests
     End Sub
 
     <Fact>
-    Public Sub PastedFolderThatDoesNotExistWarnsThenListsTheCurrentFolderOnce()
+    Public Sub FolderThatDoesNotExistWarnsThenListsTheCurrentFolderOnce()
         Dim dir = NewFolder("img/a.png", "report.txt")
         Using m = OpenMain(subFolders:=True)
             Dim title As String = Nothing
@@ -133,6 +133,13 @@ Public Class FileListTests
             Assert.Equal("警告：", title)
             Assert.Equal(dir, m.DirectoryPath.Text)
             Assert.Equal({"img||文件夹|0", "report.txt|0KB|.txt|1"}, Listed(m))
+            ' The same when 显示子文件夹 is switched while the listed folder is gone.
+            Dim gone = Path.Combine(dir, "img")
+            m.DirectoryPath.Text = gone
+            Directory.Delete(gone, True)
+            OnNextWindow(Sub(w) Press(w, "OK"))
+            m.IncludeSubDir.Checked = False
+            Assert.Equal({"report.txt|0KB|.txt|1"}, Listed(m))
         End Using
     End Sub
 

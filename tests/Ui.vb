@@ -15,12 +15,21 @@ Friend Module Ui
     ' The answers still waiting for their window; a main window that closes drops them.
     Private ReadOnly waiting As New List(Of Timer)
 
+    ' The folders that the tests make lie below this one, which each run empties first.
+    Private ReadOnly root As String = MakeRoot()
+
+    Private Function MakeRoot() As String
+        Dim dir = Path.Combine(Path.GetTempPath(), "part.Tests")
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Return dir
+    End Function
+
     ''' <summary>
     ''' Makes a new folder holding the given files (paths below it, "/" between folders; a name
     ''' ending in "/" is an empty folder), makes it the current folder and returns its path.
     ''' </summary>
     Function NewFolder(ParamArray names() As String) As String
-        Dim dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Dim dir = Path.Combine(root, Path.GetRandomFileName())
         Directory.CreateDirectory(dir)
         For Each name In names
             Dim full = Path.Combine(dir, name)
