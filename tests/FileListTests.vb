@@ -150,8 +150,7 @@ Public Class FileListTests
         File.WriteAllText(Path.Combine(full, "c.txt"), "c")
         Using m = OpenMain(subFolders:=True)
             SelectOnly(m, "outer")
-            OnNextWindow(Sub(w) DirectCast(w, RenameRunView).Btn_Close.PerformClick())
-            m.Btn_Run.PerformClick()
+            ViewRows(Of RenameRunView)(m.Btn_Run)
             Assert.Equal({"outer/" & Path.GetFileName(full) & "/File_c_00.txt"}, FilesBelow(dir))
         End Using
     End Sub

@@ -20,17 +20,12 @@ Public Class OutputTests
     Public Sub PreviewListsTheLinesAndSavesThem()
         Dim saved = Path.Combine(NewFolder(), "out.txt")
         Using m = OpenOutputPage()
-            Dim rows As String() = Nothing
             Dim label As String = Nothing
-            OnNextWindow(Sub(w)
-                             Dim v = DirectCast(w, OutputPreView)
-                             OnNextWindow(Sub(d) ChooseFile(d, saved))
-                             v.Btn_Run.PerformClick()
-                             rows = Ui.Rows(v.PreFileList)
-                             label = v.SaveFileLabel.Text
-                             v.Btn_Close.PerformClick()
-                         End Sub)
-            m.Btn_Preview.PerformClick()
+            Dim rows = ViewRows(Of OutputPreView)(m.Btn_Preview, Sub(v)
+                                                                     OnNextWindow(Sub(d) ChooseFile(d, saved))
+                                                                     v.Btn_Run.PerformClick()
+                                                                     label = v.SaveFileLabel.Text
+                                                                 End Sub)
             Dim web = m.DirectoryPath.Text
             Assert.Equal({Path.Combine(web, "img", "sub", "b.png") & "|→|" & lines(0) & "|√",
                           Path.Combine(web, "report.txt") & "|→|" & lines(1) & "|√"}, rows)
@@ -48,12 +43,7 @@ Public Class OutputTests
             m.Btn_SaveAs.PerformClick()
             Assert.Equal(saved, m.OutPutFileName.Text)
             File.WriteAllText(saved, "old" & Environment.NewLine)
-            Dim rows As String() = Nothing
-            OnNextWindow(Sub(w)
-                             rows = Ui.Rows(DirectCast(w, OutputRunView).PreFileList)
-                             DirectCast(w, OutputRunView).Btn_Close.PerformClick()
-                         End Sub)
-            m.Btn_Run.PerformClick()
+            Dim rows = ViewRows(Of OutputRunView)(m.Btn_Run)
             Assert.All(rows, Sub(r) Assert.EndsWith("|√", r))
             Assert.Equal({"old"}.Concat(lines), File.ReadAllLines(saved))
         End Using

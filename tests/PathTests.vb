@@ -36,12 +36,7 @@ Public Class PathTests
             m.MainControlPages.SelectedIndex = 2
             m.String_Seprator.Text = "|"
             SelectOnly(m, "img", "report.txt")
-            Dim lines As String() = Nothing
-            OnNextWindow(Sub(w)
-                             lines = Rows(DirectCast(w, OutputPreView).PreFileList)
-                             DirectCast(w, OutputPreView).Btn_Close.PerformClick()
-                         End Sub)
-            m.Btn_Preview.PerformClick()
+            Dim lines = ViewRows(Of OutputPreView)(m.Btn_Preview)
             Assert.Equal({Path.Combine(web, "img", "sub", "b.png") & "|→|http://192.168.1.3/img|sub/b.png",
                           Path.Combine(web, "report.txt") & "|→|http://192.168.1.3/report.txt"}, lines)
         End Using
@@ -52,12 +47,7 @@ Public Class PathTests
         Dim web = NewFolder("report.txt", "img/a.png", "img/sub/b.png")
         Using m = OpenMain(subFolders:=True)
             SelectOnly(m, "img", "report.txt")
-            Dim lines As String() = Nothing
-            OnNextWindow(Sub(w)
-                             lines = Rows(DirectCast(w, RenameRunView).PreFileList)
-                             DirectCast(w, RenameRunView).Btn_Close.PerformClick()
-                         End Sub)
-            m.Btn_Run.PerformClick()
+            Dim lines = ViewRows(Of RenameRunView)(m.Btn_Run)
             Assert.Equal({Path.Combine(web, "img", "a.png") & "|　→　|File_a_00.png|√",
                           Path.Combine(web, "img", "sub", "b.png") & "|　→　|File_b_01.png|√",
                           Path.Combine(web, "report.txt") & "|　→　|File_report_02.txt|√"}, lines)

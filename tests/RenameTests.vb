@@ -6,23 +6,10 @@ Imports Xunit
 
 ' 自动模式更名 (page 0) and 文件列表更名 (page 1).
 Public Class RenameTests
-    ' Opens the rename preview from the main window, hands it to use, and returns its rows.
-    Private Shared Function Preview(m As Main, Optional use As Action(Of RenamePreView) = Nothing) As String()
-        Dim lines As String() = Nothing
-        OnNextWindow(Sub(w)
-                         Dim v = DirectCast(w, RenamePreView)
-                         If use IsNot Nothing Then use(v)
-                         lines = Rows(v.PreFileList)
-                         v.Btn_Close.PerformClick()
-                     End Sub)
-        m.Btn_Preview.PerformClick()
-        Return lines
-    End Function
-
     ' The new names that a preview shows.
     Private Shared Function NewNames(m As Main) As String()
         m.FileListViewMenuAll.PerformClick()
-        Return Preview(m).Select(Function(r) r.Split("|"c)(2)).ToArray()
+        Return ViewRows(Of RenamePreView)(m.Btn_Preview).Select(Function(r) r.Split("|"c)(2)).ToArray()
     End Function
 
     <Fact>
@@ -30,7 +17,7 @@ Public Class RenameTests
         Dim dir = NewFolder("notes.md", "Photo.JPG", "report.txt")
         Using m = OpenMain()
             m.FileListViewMenuAll.PerformClick()
-            Dim lines = Preview(m, Sub(v) v.Btn_Run.PerformClick())
+            Dim lines = ViewRows(Of RenamePreView)(m.Btn_Preview, Sub(v) v.Btn_Run.PerformClick())
             Assert.Equal({Path.Combine(dir, "notes.md") & "|　→　|File_notes_00.md|√",
                           Path.Combine(dir, "Photo.JPG") & "|　→　|File_Photo_01.JPG|√",
                           Path.Combine(dir, "report.txt") & "|　→　|File_report_02.txt|√"}, lines)
@@ -46,8 +33,7 @@ Public Class RenameTests
             m.NumStart.Value = 7
             m.NumLen.Value = 3
             SelectOnly(m, "report.txt")
-            OnNextWindow(Sub(w) DirectCast(w, RenameRunView).Btn_Close.PerformClick())
-            m.Btn_Run.PerformClick()
+            ViewRows(Of RenameRunView)(m.Btn_Run)
             Assert.Equal({"epo_007.txt"}, FilesBelow(dir))
         End Using
     End Sub
@@ -74,13 +60,13 @@ Public Class RenameTests
             m.NewFileNameText.Text = "x.(?)"
             m.FileListViewMenuAll.PerformClick()
             Dim title As String = Nothing
-            Dim lines = Preview(m, Sub(v)
-                                       OnNextWindow(Sub(w)
-                                                        title = w.Text
-                                                        Press(w, "OK")
-                                                    End Sub)
-                                       v.Btn_Run.PerformClick()
-                                   End Sub)
+            Dim lines = ViewRows(Of RenamePreView)(m.Btn_Preview, Sub(v)
+                                                                      OnNextWindow(Sub(w)
+                                                                                       title = w.Text
+                                                                                       Press(w, "OK")
+                                                                                   End Sub)
+                                                                      v.Btn_Run.PerformClick()
+                                                                  End Sub)
             Assert.Equal("命名错误", title)
             Assert.Equal({"√", "×", "√"}, lines.Select(Function(r) r.Split("|"c)(3)))
             Assert.Equal({"b.txt", "x.md", "x.txt"}, FilesBelow(dir))
@@ -93,15 +79,10 @@ Public Class RenameTests
         Using m = OpenMain()
             m.FileListViewMenuAll.PerformClick()
             Dim renamed As String() = Nothing
-            Dim lines As String() = Nothing
-            OnNextWindow(Sub(w)
-                             Dim v = DirectCast(w, RenameRunView)
-                             renamed = FilesBelow(dir)
-                             v.Btn_Run.PerformClick()
-                             lines = Rows(v.PreFileList)
-                             v.Btn_Close.PerformClick()
-                         End Sub)
-            m.Btn_Run.PerformClick()
+            Dim lines = ViewRows(Of RenameRunView)(m.Btn_Run, Sub(v)
+                                                                  renamed = FilesBelow(dir)
+                                                                  v.Btn_Run.PerformClick()
+                                                              End Sub)
             Assert.Equal({"File_a_00.txt", "File_b_01.txt"}, renamed)
             Assert.Equal({"a.txt", "b.txt"}, FilesBelow(dir))
             Assert.Equal({"√", "√"}, lines.Select(Function(r) r.Split("|"c)(3)))
@@ -169,10 +150,9 @@ Public Class RenameTests
                 sh.Cells(3, 2).Value = "r.txt"
                 p.Save()
             End Using
-            Assert.Equal({Path.Combine(dir, "notes.md") & "|　→　|n.md", Path.Combine(dir, "report.txt") & "|　→　|r.txt"}, Preview(m))
+            Assert.Equal({Path.Combine(dir, "notes.md") & "|　→　|n.md", Path.Combine(dir, "report.txt") & "|　→　|r.txt"}, ViewRows(Of RenamePreView)(m.Btn_Preview))
             m.FileListViewMenuAll.PerformClick()
-            OnNextWindow(Sub(w) DirectCast(w, RenameRunView).Btn_Close.PerformClick())
-            m.Btn_Run.PerformClick()
+            ViewRows(Of RenameRunView)(m.Btn_Run)
             Assert.Equal({"n.md", "r.txt"}, FilesBelow(dir))
         End Using
     End Sub

@@ -68,6 +68,22 @@ Friend Module Ui
         t.Start()
     End Sub
 
+    ''' <summary>
+    ''' Clicks the button; hands the view of type T that it opens (RenamePreView, RenameRunView,
+    ''' OutputPreView or OutputRunView) to use, then returns its rows and closes it with 关闭.
+    ''' </summary>
+    Function ViewRows(Of T As Form)(button As Button, Optional use As Action(Of T) = Nothing) As String()
+        Dim lines As String() = Nothing
+        OnNextWindow(Sub(w)
+                         Dim v = DirectCast(w, T)
+                         If use IsNot Nothing Then use(v)
+                         lines = Rows(v.Controls.OfType(Of ListView)().Single())
+                         Press(v, "关　闭")
+                     End Sub)
+        button.PerformClick()
+        Return lines
+    End Function
+
     ''' <summary>A double-click on the control, as the mouse gives it.</summary>
     Sub DoubleClick(c As Control)
         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
