@@ -126,7 +126,7 @@ Public Class Main
                 .Items.Add(DirChild.Name, 0)
                 .Items.Item(ACount).SubItems.Add("")
                 .Items(ACount).SubItems.Add("文件夹")
-                .Items.Item(ACount).SubItems.Add(DirChild.LastWriteTime.ToLongTimeString)
+                .Items.Item(ACount).SubItems.Add(DirChild.LastWriteTime.ToString("g"))
             Next
         End With
     End Sub
@@ -155,7 +155,7 @@ Public Class Main
                 ' "0KB".
                 .Items.Item(IC + ACount).SubItems.Add((FileChild.Length \ 1024).ToString + "KB")
                 .Items(IC + ACount).SubItems.Add(FileChild.Extension.ToString)
-                .Items.Item(IC + ACount).SubItems.Add(FileChild.LastWriteTime.ToLongTimeString)
+                .Items.Item(IC + ACount).SubItems.Add(FileChild.LastWriteTime.ToString("g"))
 
             Next
         End With
@@ -351,7 +351,7 @@ Public Class Main
         Else
             Btn_Preview.Enabled = False
             Btn_Run.Enabled = False
-            FileListViewMenuDel.Enabled = True
+            FileListViewMenuDel.Enabled = False
             StatusBar1.Panels.Item(1).Text = "当前选择： 0 项"
         End If
 
@@ -416,14 +416,16 @@ Public Class Main
                     SH = C.Worksheets("文件更名模板")
                     Dim RenamePreView As New RenamePreView
                     ' Row 1 holds headers. From row 2 on, column 1 is the old name and column 2
-                    ' the new one; the list index is the row minus 2.
-                    For I = 2 To SH.Dimension.Rows
+                    ' the new one; the list index is the row minus 2. A workbook without the sheet,
+                    ' or with an empty one, gives no rows.
+                    For I = 2 To If(SH?.Dimension?.Rows, 1)
                         With RenamePreView.PreFileList
                             .Items.Add(SH.Cells(I, 1).Text)
                             .Items.Item(I - 2).SubItems.Add("　→　")
                             .Items.Item(I - 2).SubItems.Add(SH.Cells(I, 2).Text)
                         End With
                     Next
+                    B.Dispose()
                     RenamePreView.ShowDialog(Me)
                     RenamePreView.Dispose()
                     DirectoryPath_TextChanged(sender, e)
@@ -476,13 +478,14 @@ Public Class Main
                     C = B.Workbook
                     SH = C.Worksheets("文件更名模板")
                     Dim RenameRunView As New RenameRunView
-                    For I = 2 To SH.Dimension.Rows
+                    For I = 2 To If(SH?.Dimension?.Rows, 1)
                         With RenameRunView.PreFileList
                             .Items.Add(SH.Cells(I, 1).Text)
                             .Items.Item(I - 2).SubItems.Add("　→　")
                             .Items.Item(I - 2).SubItems.Add(SH.Cells(I, 2).Text)
                         End With
                     Next
+                    B.Dispose()
                     RenameRunView.ShowDialog(Me)
                     RenameRunView.Dispose()
                     DirectoryPath_TextChanged(sender, e)
@@ -609,6 +612,8 @@ Public Class Main
         I = InStr(NewFileNameText.Text, "(name", CompareMethod.Text)
         If I > 0 Then
             Temp_1 = Split(Mid(Strings.Right(NewFileNameText.Text.ToString, NewFileNameText.Text.ToString.Length - I + 1), 2, InStr(Strings.Right(NewFileNameText.Text.ToString, NewFileNameText.Text.ToString.Length - I), ")", CompareMethod.Text) - 1), ",", 3, CompareMethod.Text)
+            ' "(name)" and "(name,m)" leave out the last parts, which then take the fallbacks below.
+            ReDim Preserve Temp_1(2)
             ' A start that is not a number or not above zero falls back to 1, so Mid never gets a
             ' start below 1.
             If Not IsNumeric(Temp_1(1)) OrElse CInt(Temp_1(1)) <= 0 Then Temp_1(1) = 1
@@ -768,7 +773,7 @@ Public Class Main
     End Sub
 
     Private Sub OutPutStringStyle_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OutPutStringStyle.TextChanged
-        If IsNothing(OutPutStringStyle.Text.ToString) Then
+        If OutPutStringStyle.Text = "" Then
             Beep()
             MsgBox("输出格式文本框不能为空！", MsgBoxStyle.OkOnly, "错误提示")
             OutPutStringStyle.Text = "http://192.168.1.3/[Pdir]/[FileName]"
@@ -831,16 +836,17 @@ Public Class Main
         ' The text before "|" is what the dialog shows and the part after it is the pattern, so
         ' only *.xlsx files are listed.
         SaveFileDialog1.Filter = "*.xls|*.xlsx"
-        Me.SaveFileDialog1.ShowDialog()
         Dim FO As System.IO.FileInfo
-        If Not IsNothing(SaveFileDialog1.FileName) Then
+        ' Cancel saves to Temp_ and the date, e.g. Temp_2026-12-15.xlsx, in the program's folder.
+        If Me.SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             FO = New System.IO.FileInfo(SaveFileDialog1.FileName)
         Else
-            FO = New System.IO.FileInfo(System.IO.Path.Combine(Application.StartupPath, "Temp_" & Now().ToShortDateString & ".xlsx"))
+            FO = New System.IO.FileInfo(System.IO.Path.Combine(Application.StartupPath, "Temp_" & Now().ToString("yyyy-MM-dd") & ".xlsx"))
         End If
         OutBook.File = FO
 
         OutBook.Save()
+        OutBook.Dispose()
         TB_FileRenameDownload.Text = FO.FullName.ToString
         ' Fills the load box too, so the saved workbook is the one used next.
         TB_FileRenameLoad.Text = FO.FullName.ToString
@@ -855,14 +861,13 @@ Public Class Main
         End If
         OpenFileDialog1.Filter = "*.xls|*.xlsx"
         OpenFileDialog1.FileName = Me.TB_FileRenameLoad.Text.ToString
-        Me.OpenFileDialog1.ShowDialog()
-        If Not IsNothing(OpenFileDialog1.FileName) Then
+        If Me.OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             TB_FileRenameLoad.Text = OpenFileDialog1.FileName.ToString
             ' Shows the workbook's folder, which reloads the list.
             DirectoryPath.Text = TB_FileRenameLoad.Text.Substring(0, TB_FileRenameLoad.Text.ToString.LastIndexOf(IO.Path.DirectorySeparatorChar))
             ' Selecting an item enables preview and run and gives Page_Rename_AllFiles a
-            ' selection. The workbook sits in that folder, so the list is not empty.
-            FileList.Items.Item(0).Selected = True
+            ' selection. A folder that is already shown is not reloaded, so its list may be empty.
+            If FileList.Items.Count > 0 Then FileList.Items.Item(0).Selected = True
         Else
             TB_FileRenameLoad.Text = ""
         End If

@@ -18,9 +18,8 @@ Public Class OutputPreView
         End If
 
         Dim WriteStream As IO.StreamWriter
-        ' AppendText creates the file or adds to its end, so saving twice to one file writes the
-        ' lines twice.
-        WriteStream = IO.File.AppendText(Me.SaveFileDialog1.FileName.ToString)
+        ' The dialog has asked before replacing a file, so an existing one is written anew.
+        WriteStream = IO.File.CreateText(Me.SaveFileDialog1.FileName.ToString)
 
         Dim i As Integer
         Dim flag As Boolean
@@ -35,6 +34,8 @@ Public Class OutputPreView
             Catch ex As Exception
                 flag = False
             End Try
+            ' A mark from an earlier save is replaced, so it stays in the 操作结果 column.
+            If Me.PreFileList.Items(i).SubItems.Count > 3 Then Me.PreFileList.Items(i).SubItems.RemoveAt(3)
             If flag = True Then
                 Me.PreFileList.Items(i).SubItems.Add("√")
             Else

@@ -35,8 +35,6 @@ Public Class OutputRunView
                 flag = False
             End Try
             If flag = True Then
-                ' Add puts the mark after the existing subitems, so a later save-as adds a second
-                ' column of marks.
                 Me.PreFileList.Items(i).SubItems.Add("√")
             Else
                 Me.PreFileList.Items(i).SubItems.Add("×")
@@ -58,7 +56,8 @@ Public Class OutputRunView
         End If
 
         Dim WriteStream As IO.StreamWriter
-        WriteStream = IO.File.AppendText(Me.SaveFileDialog1.FileName.ToString)
+        ' The dialog has asked before replacing a file, so an existing one is written anew.
+        WriteStream = IO.File.CreateText(Me.SaveFileDialog1.FileName.ToString)
 
         Dim i As Integer
         Dim flag As Boolean
@@ -71,6 +70,8 @@ Public Class OutputRunView
             Catch ex As Exception
                 flag = False
             End Try
+            ' A mark from the save on opening is replaced, so it stays in the 操作结果 column.
+            If Me.PreFileList.Items(i).SubItems.Count > 3 Then Me.PreFileList.Items(i).SubItems.RemoveAt(3)
             If flag = True Then
                 Me.PreFileList.Items(i).SubItems.Add("√")
             Else

@@ -17,12 +17,13 @@ Public Class OutputTests
     End Function
 
     <Fact>
-    Public Sub PreviewListsTheLinesAndSavesThem()
+    Public Sub PreviewListsTheLinesAndSavesThemInPlaceOfAnOldFile()
         Dim saved = Path.Combine(NewFolder(), "out.txt")
+        File.WriteAllText(saved, "old")
         Using m = OpenOutputPage()
             Dim label As String = Nothing
             Dim rows = ViewRows(Of OutputPreView)(m.Btn_Preview, Sub(v)
-                                                                     OnNextWindow(Sub(d) ChooseFile(d, saved))
+                                                                     OnNextWindow(Sub(d) ReplaceFile(d, saved))
                                                                      v.Btn_Run.PerformClick()
                                                                      label = v.SaveFileLabel.Text
                                                                  End Sub)
@@ -35,7 +36,7 @@ Public Class OutputTests
     End Sub
 
     <Fact>
-    Public Sub RunAppendsTheLinesToTheChosenFile()
+    Public Sub RunAppendsTheLinesToTheChosenFileAndSaveAsReplacesIt()
         Dim saved = Path.Combine(NewFolder(), "out.txt")
         Using m = OpenOutputPage()
             m.IncludeOutPutFile.Checked = True
@@ -43,9 +44,16 @@ Public Class OutputTests
             m.Btn_SaveAs.PerformClick()
             Assert.Equal(saved, m.OutPutFileName.Text)
             File.WriteAllText(saved, "old" & Environment.NewLine)
-            Dim rows = ViewRows(Of OutputRunView)(m.Btn_Run)
+            Dim appended As String() = Nothing
+            Dim rows = ViewRows(Of OutputRunView)(m.Btn_Run, Sub(v)
+                                                                 appended = File.ReadAllLines(saved)
+                                                                 OnNextWindow(Sub(d) ReplaceFile(d, saved))
+                                                                 v.Btn_Run.PerformClick()
+                                                             End Sub)
             Assert.All(rows, Sub(r) Assert.EndsWith("|√", r))
-            Assert.Equal({"old"}.Concat(lines), File.ReadAllLines(saved))
+            Assert.Equal({"old"}.Concat(lines), appended)
+            ' 另存 to the same file replaces it.
+            Assert.Equal(lines, File.ReadAllLines(saved))
         End Using
     End Sub
 

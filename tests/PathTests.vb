@@ -61,6 +61,11 @@ Public Class PathTests
         Dim book = Path.Combine(web, "t.xlsx")
         Using m = OpenMain()
             m.MainControlPages.SelectedIndex = 1
+            ' Cancel with nothing loaded leaves the box empty and the folder as it is.
+            OnNextWindow(Sub(w) Press(w, "Cancel"))
+            m.Bt_FileRenameLoad.PerformClick()
+            Assert.Equal("", m.TB_FileRenameLoad.Text)
+            Assert.Equal(web, m.DirectoryPath.Text)
             SelectOnly(m, "report.txt")
             OnNextWindow(Sub(w) ChooseFile(w, book))
             m.Bt_FileRenameDownload.PerformClick()
@@ -71,6 +76,27 @@ Public Class PathTests
             Assert.Equal(web, m.DirectoryPath.Text)
             Assert.Equal({"notes.md", "report.txt", "t.xlsx"}, m.FileList.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
             Assert.True(m.FileList.Items(0).Selected)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoadFromTheShownFolderWhileItsListIsEmpty()
+        Dim dir = NewFolder()
+        Dim book = Path.Combine(dir, "t.xlsx")
+        Using m = OpenMain()
+            m.MainControlPages.SelectedIndex = 1
+            ' 下载 with nothing selected warns, then saves into the shown folder without reloading it.
+            OnNextWindow(Sub(w)
+                             OnNextWindow(Sub(d) ChooseFile(d, book))
+                             Press(w, "OK")
+                         End Sub)
+            m.Bt_FileRenameDownload.PerformClick()
+            Assert.Equal(book, m.TB_FileRenameLoad.Text)
+            Assert.Equal(0, m.FileList.Items.Count)
+            OnNextWindow(Sub(w) Press(w, "Open"))
+            m.Bt_FileRenameLoad.PerformClick()
+            Assert.Equal(book, m.TB_FileRenameLoad.Text)
+            Assert.Equal(dir, m.DirectoryPath.Text)
         End Using
     End Sub
 End Class

@@ -29,6 +29,11 @@ Public Class RenameTests
     Public Sub PatternRunTakesPartOfTheNameAndCountsFromTheStartWithItsLength()
         Dim dir = NewFolder("report.txt")
         Using m = OpenMain()
+            ' Without a length, the rest of the name; without a start, all of it.
+            m.NewFileNameText.Text = "(name,2).(?)"
+            Assert.Equal({"eport.txt"}, NewNames(m))
+            m.NewFileNameText.Text = "(name)_(*)"
+            Assert.Equal({"report_00"}, NewNames(m))
             m.NewFileNameText.Text = "(name,2,3)_(*).(?)"
             m.NumStart.Value = 7
             m.NumLen.Value = 3
@@ -119,6 +124,25 @@ Public Class RenameTests
     End Sub
 
     <Fact>
+    Public Sub DownloadCancelledSavesTheTemplateInTheProgramFolder()
+        Dim dir = NewFolder("report.txt")
+        Using m = OpenMain()
+            SelectOnly(m, "report.txt")
+            m.MainControlPages.SelectedIndex = 1
+            OnNextWindow(Sub(w) Press(w, "Cancel"))
+            m.Bt_FileRenameDownload.PerformClick()
+            Dim book = m.TB_FileRenameDownload.Text
+            Try
+                Assert.Equal(Path.Combine(Application.StartupPath, "Temp_" & Now.ToString("yyyy-MM-dd") & ".xlsx"), book)
+                Assert.True(File.Exists(book))
+                Assert.Equal({"report.txt"}, FilesBelow(dir))
+            Finally
+                File.Delete(book)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DownloadWithNothingSelectedWarnsAndWritesTheHeadersAlone()
         Dim dir = NewFolder("report.txt")
         Dim book = Path.Combine(dir, "t.xlsx")
@@ -154,6 +178,23 @@ Public Class RenameTests
             m.FileListViewMenuAll.PerformClick()
             ViewRows(Of RenameRunView)(m.Btn_Run)
             Assert.Equal({"n.md", "r.txt"}, FilesBelow(dir))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TemplateWithoutItsSheetPreviewsAndRunsNoRows()
+        Dim book = Path.Combine(NewFolder(), "t.xlsx")
+        Using p As New ExcelPackage(New FileInfo(book))
+            p.Workbook.Worksheets.Add("Sheet1").Cells(2, 1).Value = "report.txt"
+            p.Save()
+        End Using
+        Using m = OpenMain()
+            m.MainControlPages.SelectedIndex = 1
+            OnNextWindow(Sub(w) ChooseFile(w, book))
+            m.Bt_FileRenameLoad.PerformClick()
+            Assert.Empty(ViewRows(Of RenamePreView)(m.Btn_Preview))
+            m.FileListViewMenuAll.PerformClick()
+            Assert.Empty(ViewRows(Of RenameRunView)(m.Btn_Run))
         End Using
     End Sub
 End Class

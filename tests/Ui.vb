@@ -100,6 +100,12 @@ Friend Module Ui
         Press(dialog, If(dialog.Text = "Open", "Open", "Save"))
     End Sub
 
+    ''' <summary>Answers a save dialog with this existing file, and confirms replacing it.</summary>
+    Sub ReplaceFile(dialog As Form, fullPath As String)
+        OnNextWindow(Sub(w) Press(w, "OK"))
+        ChooseFile(dialog, fullPath)
+    End Sub
+
     ''' <summary>Selects the list's items with these names, and no other.</summary>
     Sub SelectOnly(m As Main, ParamArray names() As String)
         For Each it As ListViewItem In m.FileList.Items
