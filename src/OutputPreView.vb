@@ -1,6 +1,3 @@
-''' <summary>
-''' [File Name: OutputView/预览]
-''' </summary>
 Public Class OutputPreView
     Private Sub Btn_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Close.Click
         ' Close ends ShowDialog and the caller disposes the form; a form disposed inside its own

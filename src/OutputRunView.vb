@@ -1,6 +1,3 @@
-''' <summary>
-''' [File Name: OutputViewRun/开始执行_预览窗口]
-''' </summary>
 Public Class OutputRunView
     Private Sub Btn_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Close.Click
         Me.Close()
