@@ -4,7 +4,7 @@ Imports System.Runtime.InteropServices
 
 Public Class Main
 
-    Private Sub BtnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Close.Click
+    Private Sub Btn_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Close.Click
         ' End stops the whole process right after the form is disposed.
         Me.Dispose()
         End
@@ -25,8 +25,8 @@ Public Class Main
     ''' Setting DirectoryPath.Text fires its TextChanged handler, which fills the list, so the
     ''' columns must exist first.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        FileListView_int()
+    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        FileListView_Init()
         DirectoryPath.Text = System.IO.Directory.GetCurrentDirectory.ToString
         FileList.SmallImageList = FileType_Small_ImageList
         FileList.LargeImageList = FileType_Large_ImageList
@@ -66,7 +66,7 @@ Public Class Main
     ''' Column order must match the order in which the Show methods add subitems: name, size, type,
     ''' modified.
     ''' </summary>
-    Private Sub FileListView_int()
+    Private Sub FileListView_Init()
         '初始化文件列表的显示模式
         FileList.Items.Clear()
         FileList.Columns.Add("名称", 300, HorizontalAlignment.Left)
@@ -161,7 +161,7 @@ Public Class Main
         End With
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileListViewMenuItem1.Click
+    Private Sub FileListViewMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileListViewMenuItem1.Click
         FileList.View = View.LargeIcon
         FileListViewMenuItemReset()
         FileListViewMenuItem1.RadioCheck = True
@@ -286,7 +286,7 @@ Public Class Main
 
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileListViewMenuSelectEx.Click
+    Private Sub FileListViewMenuSelectEx_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileListViewMenuSelectEx.Click
         '按文件类型选择文件
         Dim FileType As String
         FileType = ""
