@@ -406,14 +406,14 @@ Public Class Main
             ElseIf MainControlPages.SelectedIndex = 1 Then
                 ' On this page the selected files only gate the action; the rows come from the
                 ' workbook.
-                Dim A As System.IO.FileInfo, B As ExcelPackage
-                Dim C As ExcelWorkbook, SH As ExcelWorksheet, I As Integer
-                A = New System.IO.FileInfo(TB_FileRenameLoad.Text.ToString)
-                If A.Exists Then
-                    B = New OfficeOpenXml.ExcelPackage(A)
-                    C = B.Workbook
+                Dim TemplateFile As System.IO.FileInfo, InBook As ExcelPackage
+                Dim InBook_Main As ExcelWorkbook, SH As ExcelWorksheet, I As Integer
+                TemplateFile = New System.IO.FileInfo(TB_FileRenameLoad.Text.ToString)
+                If TemplateFile.Exists Then
+                    InBook = New OfficeOpenXml.ExcelPackage(TemplateFile)
+                    InBook_Main = InBook.Workbook
                     ' The sheet name must match the one written by Bt_FileRenameDownload_Click.
-                    SH = C.Worksheets("文件更名模板")
+                    SH = InBook_Main.Worksheets("文件更名模板")
                     Dim RenamePreView As New RenamePreView
                     ' Row 1 holds headers. From row 2 on, column 1 is the old name and column 2
                     ' the new one; the list index is the row minus 2. A workbook without the sheet,
@@ -425,7 +425,7 @@ Public Class Main
                             .Items.Item(I - 2).SubItems.Add(SH.Cells(I, 2).Text)
                         End With
                     Next
-                    B.Dispose()
+                    InBook.Dispose()
                     RenamePreView.ShowDialog(Me)
                     RenamePreView.Dispose()
                     DirectoryPath_TextChanged(sender, e)
@@ -470,13 +470,13 @@ Public Class Main
                 RenameRunView.Dispose()
                 DirectoryPath_TextChanged(sender, e)
             ElseIf MainControlPages.SelectedIndex = 1 Then
-                Dim A As System.IO.FileInfo, B As ExcelPackage
-                Dim C As ExcelWorkbook, SH As ExcelWorksheet, I As Integer
-                A = New System.IO.FileInfo(TB_FileRenameLoad.Text.ToString)
-                If A.Exists Then
-                    B = New OfficeOpenXml.ExcelPackage(A)
-                    C = B.Workbook
-                    SH = C.Worksheets("文件更名模板")
+                Dim TemplateFile As System.IO.FileInfo, InBook As ExcelPackage
+                Dim InBook_Main As ExcelWorkbook, SH As ExcelWorksheet, I As Integer
+                TemplateFile = New System.IO.FileInfo(TB_FileRenameLoad.Text.ToString)
+                If TemplateFile.Exists Then
+                    InBook = New OfficeOpenXml.ExcelPackage(TemplateFile)
+                    InBook_Main = InBook.Workbook
+                    SH = InBook_Main.Worksheets("文件更名模板")
                     Dim RenameRunView As New RenameRunView
                     For I = 2 To If(SH?.Dimension?.Rows, 1)
                         With RenameRunView.PreFileList
@@ -485,7 +485,7 @@ Public Class Main
                             .Items.Item(I - 2).SubItems.Add(SH.Cells(I, 2).Text)
                         End With
                     Next
-                    B.Dispose()
+                    InBook.Dispose()
                     RenameRunView.ShowDialog(Me)
                     RenameRunView.Dispose()
                     DirectoryPath_TextChanged(sender, e)
@@ -598,7 +598,7 @@ Public Class Main
         Dim EachFile As System.IO.FileInfo
         Dim I, J As Integer
         Dim RenameFilesStruct() As String
-        Dim NumStruct(), Temp_1() As String
+        Dim NumStruct(), NameArgs() As String
         ReDim RenameFilesStruct(SFiles.Length - 1)
         ReDim NumStruct(SFiles.Length - 1)
 
@@ -611,21 +611,21 @@ Public Class Main
         ' file name is therefore replaced too in the steps below.
         I = InStr(NewFileNameText.Text, "(name", CompareMethod.Text)
         If I > 0 Then
-            Temp_1 = Split(Mid(Strings.Right(NewFileNameText.Text.ToString, NewFileNameText.Text.ToString.Length - I + 1), 2, InStr(Strings.Right(NewFileNameText.Text.ToString, NewFileNameText.Text.ToString.Length - I), ")", CompareMethod.Text) - 1), ",", 3, CompareMethod.Text)
+            NameArgs = Split(Mid(Strings.Right(NewFileNameText.Text.ToString, NewFileNameText.Text.ToString.Length - I + 1), 2, InStr(Strings.Right(NewFileNameText.Text.ToString, NewFileNameText.Text.ToString.Length - I), ")", CompareMethod.Text) - 1), ",", 3, CompareMethod.Text)
             ' "(name)" and "(name,m)" leave out the last parts, which then take the fallbacks below.
-            ReDim Preserve Temp_1(2)
+            ReDim Preserve NameArgs(2)
             ' A start that is not a number or not above zero falls back to 1, so Mid never gets a
             ' start below 1.
-            If Not IsNumeric(Temp_1(1)) OrElse CInt(Temp_1(1)) <= 0 Then Temp_1(1) = 1
+            If Not IsNumeric(NameArgs(1)) OrElse CInt(NameArgs(1)) <= 0 Then NameArgs(1) = 1
             ' A length that is not a number falls back to 256.
-            If Not IsNumeric(Temp_1(2)) Then Temp_1(2) = 256
+            If Not IsNumeric(NameArgs(2)) Then NameArgs(2) = 256
             For J = 0 To SFiles.Length - 1
                 EachFile = New System.IO.FileInfo(SFiles(J).ToString)
                 ' Each name is rebuilt from the template, not from the loop above. Only the first
-                ' "(name,...)" token is replaced: it becomes Temp_1(2) characters of the base name
-                ' (no extension), starting at position Temp_1(1). For "report.txt" and
+                ' "(name,...)" token is replaced: it becomes NameArgs(2) characters of the base name
+                ' (no extension), starting at position NameArgs(1). For "report.txt" and
                 ' "(name,2,3)" the result is "epo". A start past the end gives an empty string.
-                RenameFilesStruct(J) = Replace(NewFileNameText.Text.ToString, "(" & Mid(Strings.Right(NewFileNameText.Text.ToString, NewFileNameText.Text.ToString.Length - I + 1), 2, InStr(Strings.Right(NewFileNameText.Text.ToString, NewFileNameText.Text.ToString.Length - I), ")", CompareMethod.Text) - 1) & ")", Mid(Strings.Left(EachFile.Name.ToString, EachFile.Name.Length - EachFile.Extension.Length), Temp_1(1), Temp_1(2)), 1, 1, CompareMethod.Text)
+                RenameFilesStruct(J) = Replace(NewFileNameText.Text.ToString, "(" & Mid(Strings.Right(NewFileNameText.Text.ToString, NewFileNameText.Text.ToString.Length - I + 1), 2, InStr(Strings.Right(NewFileNameText.Text.ToString, NewFileNameText.Text.ToString.Length - I), ")", CompareMethod.Text) - 1) & ")", Mid(Strings.Left(EachFile.Name.ToString, EachFile.Name.Length - EachFile.Extension.Length), NameArgs(1), NameArgs(2)), 1, 1, CompareMethod.Text)
             Next
         End If
 

@@ -19,21 +19,21 @@ Public Class OutputPreView
         WriteStream = IO.File.CreateText(Me.SaveFileDialog1.FileName.ToString)
 
         Dim i As Integer
-        Dim flag As Boolean
+        Dim OpeResult As Boolean
         Dim Preview_String As String
         For i = 0 To Me.PreFileList.Items.Count - 1
-            flag = True
+            OpeResult = True
             Try
                 ' Column 2 holds the output line; a row without it throws, is caught, and is
                 ' marked ×.
                 Preview_String = Me.PreFileList.Items(i).SubItems(2).Text.ToString
                 WriteStream.WriteLine(Preview_String)
             Catch ex As Exception
-                flag = False
+                OpeResult = False
             End Try
             ' A mark from an earlier save is replaced, so it stays in the 操作结果 column.
             If Me.PreFileList.Items(i).SubItems.Count > 3 Then Me.PreFileList.Items(i).SubItems.RemoveAt(3)
-            If flag = True Then
+            If OpeResult = True Then
                 Me.PreFileList.Items(i).SubItems.Add("√")
             Else
                 Me.PreFileList.Items(i).SubItems.Add("×")
