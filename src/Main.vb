@@ -113,7 +113,6 @@ Public Class Main
         'Sub DirListViewShow() 显示目录列表
         '******************************************************************
         Dim ACount As Integer
-        Dim DirPapa As System.IO.DirectoryInfo
         Dim DirChildren() As String
         Dim DirChild As System.IO.DirectoryInfo
 
@@ -389,11 +388,9 @@ Public Class Main
             ' output list.
             If MainControlPages.SelectedIndex = 0 Then
                 Dim I As Integer, OutPutStruct() As String
-                Dim EachFile As System.IO.FileInfo
                 OutPutStruct = CreateRenameFilesArray(RenameFilesStruct)
                 Dim RenamePreView As New RenamePreView
                 For I = 0 To RenameFilesStruct.Length - 1
-                    EachFile = New System.IO.FileInfo(RenameFilesStruct(I).ToString)
                     With RenamePreView.PreFileList
                         .Items.Add(RenameFilesStruct(I))
                         .Items.Item(I).SubItems.Add("　→　")
@@ -454,11 +451,9 @@ Public Class Main
         If Not IsNothing(RenameFilesStruct) Then
             If MainControlPages.SelectedIndex = 0 Then
                 Dim I As Integer, OutPutStruct() As String
-                Dim EachFile As System.IO.FileInfo
                 OutPutStruct = CreateRenameFilesArray(RenameFilesStruct)
                 Dim RenameRunView As New RenameRunView
                 For I = 0 To RenameFilesStruct.Length - 1
-                    EachFile = New System.IO.FileInfo(RenameFilesStruct(I).ToString)
                     With RenameRunView.PreFileList
                         .Items.Add(RenameFilesStruct(I))
 
@@ -604,7 +599,6 @@ Public Class Main
 
 
         For J = 0 To SFiles.Length - 1
-            EachFile = New System.IO.FileInfo(SFiles(J).ToString)
             RenameFilesStruct(J) = NewFileNameText.Text.ToString
         Next
         ' The "(name...)" token is resolved first. Any "(*)" or ".(?)" that comes in with the old
@@ -803,7 +797,6 @@ Public Class Main
         ' Same sheet name that preview and run look up.
         Dim OutBook_Sheet_RenameModel As ExcelWorksheet = OutBook_Main.Worksheets.Add("文件更名模板")
         Dim Rename_Files() As String = Page_Rename_AllFiles()
-        Dim EachFile As System.IO.FileInfo
 
         OutBook_Main.Properties.Category = "临时文件"
         OutBook_Main.Properties.Author = "张三"
