@@ -345,13 +345,13 @@ Public Class Main
                 Btn_Run.Enabled = True
                 FileListViewMenuDel.Enabled = True
             End If
-            ' Panel 1 is the stretching middle panel of the status bar.
-            StatusBar1.Panels.Item(1).Text = "当前选择： " + FileList.SelectedItems.Count.ToString + " 项"
+            ' StatusBarPanel2 is the stretching middle panel of the status bar.
+            StatusBarPanel2.Text = "当前选择： " + FileList.SelectedItems.Count.ToString + " 项"
         Else
             Btn_Preview.Enabled = False
             Btn_Run.Enabled = False
             FileListViewMenuDel.Enabled = False
-            StatusBar1.Panels.Item(1).Text = "当前选择： 0 项"
+            StatusBarPanel2.Text = "当前选择： 0 项"
         End If
 
     End Sub
@@ -675,7 +675,7 @@ Public Class Main
         C1 = C1 + Me.CharStart.Items(Num)
         ' Pads on the left with underscores; with Len 3, "BE" becomes "_BE". Strings already that
         ' long are left as they are.
-        If C1.Length < Me.CharLen.Value Then C1 = StrDup(Len - C1.Length, "_") + C1
+        If C1.Length < Len Then C1 = StrDup(Len - C1.Length, "_") + C1
         Return C1
     End Function
 

@@ -19,10 +19,10 @@ Public Class FileListTests
             Assert.Equal({"img||文件夹|0", "report.txt|0KB|.txt|1"}, Listed(m))
             Assert.False(m.Btn_Preview.Enabled)
             SelectOnly(m, "img", "report.txt")
-            Assert.Equal("当前选择： 2 项", m.StatusBar1.Panels(1).Text)
+            Assert.Equal("当前选择： 2 项", m.StatusBarPanel2.Text)
             Assert.True(m.Btn_Preview.Enabled And m.Btn_Run.Enabled)
             SelectOnly(m)
-            Assert.Equal("当前选择： 0 项", m.StatusBar1.Panels(1).Text)
+            Assert.Equal("当前选择： 0 项", m.StatusBarPanel2.Text)
             Assert.False(m.Btn_Preview.Enabled Or m.Btn_Run.Enabled)
         End Using
     End Sub
