@@ -17,7 +17,7 @@ Partial Class OutputRunView
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Btn_Run As System.Windows.Forms.Button
+    Friend WithEvents Btn_SaveAs As System.Windows.Forms.Button
     Friend WithEvents Btn_Close As System.Windows.Forms.Button
     Public WithEvents PreFileList As System.Windows.Forms.ListView
     Friend WithEvents 源文件 As System.Windows.Forms.ColumnHeader
@@ -32,7 +32,7 @@ Partial Class OutputRunView
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.Btn_Run = New System.Windows.Forms.Button()
+        Me.Btn_SaveAs = New System.Windows.Forms.Button()
         Me.Btn_Close = New System.Windows.Forms.Button()
         Me.PreFileList = New System.Windows.Forms.ListView()
         Me.源文件 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
@@ -52,13 +52,13 @@ Partial Class OutputRunView
         Me.Label1.TabIndex = 1
         Me.Label1.Text = "预览执行结果："
         '
-        'Btn_Run
+        'Btn_SaveAs
         '
-        Me.Btn_Run.Location = New System.Drawing.Point(480, 523)
-        Me.Btn_Run.Name = "Btn_Run"
-        Me.Btn_Run.Size = New System.Drawing.Size(75, 32)
-        Me.Btn_Run.TabIndex = 2
-        Me.Btn_Run.Text = "另存为…"
+        Me.Btn_SaveAs.Location = New System.Drawing.Point(480, 523)
+        Me.Btn_SaveAs.Name = "Btn_SaveAs"
+        Me.Btn_SaveAs.Size = New System.Drawing.Size(75, 32)
+        Me.Btn_SaveAs.TabIndex = 2
+        Me.Btn_SaveAs.Text = "另存为…"
         '
         'Btn_Close
         '
@@ -123,7 +123,7 @@ Partial Class OutputRunView
         Me.Controls.Add(Me.SaveFileLabel)
         Me.Controls.Add(Me.PreFileList)
         Me.Controls.Add(Me.Btn_Close)
-        Me.Controls.Add(Me.Btn_Run)
+        Me.Controls.Add(Me.Btn_SaveAs)
         Me.Controls.Add(Me.Label1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False

@@ -43,7 +43,7 @@ Public Class OutputRunView
         Me.SaveFileLabel.Text &= " －保存成功！"
     End Sub
 
-    Private Sub Btn_Run_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Run.Click
+    Private Sub Btn_Run_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_SaveAs.Click
         Me.SaveFileDialog1.InitialDirectory = IO.Directory.GetCurrentDirectory.ToString
         If Me.SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         If Me.SaveFileDialog1.FileName.ToString = "" Then

@@ -20,7 +20,7 @@ Partial Class RenameRunView
     '可以使用 Windows 窗体设计器修改它。
     '不要使用代码编辑器修改它。
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Btn_Run As System.Windows.Forms.Button
+    Friend WithEvents Btn_Undo As System.Windows.Forms.Button
     Friend WithEvents Btn_Close As System.Windows.Forms.Button
     Friend WithEvents 源文件 As System.Windows.Forms.ColumnHeader
     Friend WithEvents 重命名 As System.Windows.Forms.ColumnHeader
@@ -30,7 +30,7 @@ Partial Class RenameRunView
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label
-        Me.Btn_Run = New System.Windows.Forms.Button
+        Me.Btn_Undo = New System.Windows.Forms.Button
         Me.Btn_Close = New System.Windows.Forms.Button
         Me.PreFileList = New System.Windows.Forms.ListView
         Me.源文件 = New System.Windows.Forms.ColumnHeader
@@ -48,13 +48,13 @@ Partial Class RenameRunView
         Me.Label1.TabIndex = 1
         Me.Label1.Text = "预览执行结果："
         '
-        'Btn_Run
+        'Btn_Undo
         '
-        Me.Btn_Run.Location = New System.Drawing.Point(480, 524)
-        Me.Btn_Run.Name = "Btn_Run"
-        Me.Btn_Run.Size = New System.Drawing.Size(75, 32)
-        Me.Btn_Run.TabIndex = 2
-        Me.Btn_Run.Text = "撤　消"
+        Me.Btn_Undo.Location = New System.Drawing.Point(480, 524)
+        Me.Btn_Undo.Name = "Btn_Undo"
+        Me.Btn_Undo.Size = New System.Drawing.Size(75, 32)
+        Me.Btn_Undo.TabIndex = 2
+        Me.Btn_Undo.Text = "撤　消"
         '
         'Btn_Close
         '
@@ -104,7 +104,7 @@ Partial Class RenameRunView
         Me.ClientSize = New System.Drawing.Size(663, 568)
         Me.Controls.Add(Me.PreFileList)
         Me.Controls.Add(Me.Btn_Close)
-        Me.Controls.Add(Me.Btn_Run)
+        Me.Controls.Add(Me.Btn_Undo)
         Me.Controls.Add(Me.Label1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False

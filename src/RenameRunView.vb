@@ -48,7 +48,7 @@ Public Class RenameRunView
     ''' 撤消: each file that the run renamed (marked √) gets its original path back, and its mark
     ''' shows √ or × for this rename.
     ''' </summary>
-    Private Sub Btn_Run_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Run.Click
+    Private Sub Btn_Run_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Undo.Click
         Dim i As Integer
         Dim FormerName, LateName As String
         For i = 0 To PreFileList.Items.Count - 1

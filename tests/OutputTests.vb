@@ -24,7 +24,7 @@ Public Class OutputTests
             Dim label As String = Nothing
             Dim rows = ViewRows(Of OutputPreView)(m.Btn_Preview, Sub(v)
                                                                      OnNextWindow(Sub(d) ReplaceFile(d, saved))
-                                                                     v.Btn_Run.PerformClick()
+                                                                     v.Btn_SaveAs.PerformClick()
                                                                      label = v.SaveFileLabel.Text
                                                                  End Sub)
             Dim web = m.DirectoryPath.Text
@@ -48,7 +48,7 @@ Public Class OutputTests
             Dim rows = ViewRows(Of OutputRunView)(m.Btn_Run, Sub(v)
                                                                  appended = File.ReadAllLines(saved)
                                                                  OnNextWindow(Sub(d) ReplaceFile(d, saved))
-                                                                 v.Btn_Run.PerformClick()
+                                                                 v.Btn_SaveAs.PerformClick()
                                                              End Sub)
             Assert.All(rows, Sub(r) Assert.EndsWith("|√", r))
             Assert.Equal({"old"}.Concat(lines), appended)

@@ -86,7 +86,7 @@ Public Class RenameTests
             Dim renamed As String() = Nothing
             Dim lines = ViewRows(Of RenameRunView)(m.Btn_Run, Sub(v)
                                                                   renamed = FilesBelow(dir)
-                                                                  v.Btn_Run.PerformClick()
+                                                                  v.Btn_Undo.PerformClick()
                                                               End Sub)
             Assert.Equal({"File_a_00.txt", "File_b_01.txt"}, renamed)
             Assert.Equal({"a.txt", "b.txt"}, FilesBelow(dir))
