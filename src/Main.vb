@@ -304,25 +304,25 @@ Public Class Main
             Dim FileChild As System.IO.FileInfo
             With FileList
 
-                ' Folders are listed before files. The first SelectedFolder_Count items are
+                ' Folders are listed before files. The first ListedFolder_Count items are
                 ' folders when IncludeSubDir is checked; otherwise all items are files.
-                Dim SelectedFolder_Count As Integer
+                Dim ListedFolder_Count As Integer
                 If IncludeSubDir.Checked Then
-                    SelectedFolder_Count = System.IO.Directory.GetDirectories(DirectoryPath.Text.ToString).Length
+                    ListedFolder_Count = System.IO.Directory.GetDirectories(DirectoryPath.Text.ToString).Length
                 Else
-                    SelectedFolder_Count = 0
+                    ListedFolder_Count = 0
                 End If
                 '文件夹
                 For Each EachFS In Files
                     If StrComp(UCase(EachFS), "DIR", CompareMethod.Binary) = 0 Then
-                        For I = 0 To SelectedFolder_Count - 1
+                        For I = 0 To ListedFolder_Count - 1
                             .Items.Item(I).Selected = True
                         Next I
                         Exit For
                     End If
                 Next
                 '选择文件
-                For I = SelectedFolder_Count To .Items.Count - 1
+                For I = ListedFolder_Count To .Items.Count - 1
                     FileChild = New System.IO.FileInfo(DirectoryPath.Text.ToString + "\" + .Items.Item(I).Text.ToString)
 
                     For Each EachFS In Files
