@@ -294,12 +294,12 @@ Public Class Main
 
         If Not IsNothing(FileType) Then
             Dim I As Integer
-            Dim Files() As String
+            Dim FileTypes() As String
 
             ' "|" separates entries. "dir" selects folders, "*" every file, and any other entry an
             ' extension without the dot, compared without case, so "mp3" matches ".MP3". Selection
             ' only adds; items already selected stay selected.
-            Files = Split(FileType, "|", , CompareMethod.Text)
+            FileTypes = Split(FileType, "|", , CompareMethod.Text)
             Dim EachFS As String
             Dim FileChild As System.IO.FileInfo
             With FileList
@@ -313,7 +313,7 @@ Public Class Main
                     ListedFolder_Count = 0
                 End If
                 '文件夹
-                For Each EachFS In Files
+                For Each EachFS In FileTypes
                     If StrComp(UCase(EachFS), "DIR", CompareMethod.Binary) = 0 Then
                         For I = 0 To ListedFolder_Count - 1
                             .Items.Item(I).Selected = True
@@ -325,7 +325,7 @@ Public Class Main
                 For I = ListedFolder_Count To .Items.Count - 1
                     FileChild = New System.IO.FileInfo(DirectoryPath.Text.ToString + "\" + .Items.Item(I).Text.ToString)
 
-                    For Each EachFS In Files
+                    For Each EachFS In FileTypes
                         If (StrComp("." & UCase(EachFS), UCase(FileChild.Extension.ToString), CompareMethod.Binary) = 0) Or StrComp(Trim(EachFS), "*", CompareMethod.Binary) = 0 Then
                             .Items.Item(I).Selected = True
                             Exit For
